@@ -313,7 +313,7 @@ proc_exit:
 
     Private Sub txtFileBase_DragDrop(sender As Object, e As DragEventArgs) Handles txtFileBase.DragDrop
         Dim strData() As String = e.Data.GetData(DataFormats.FileDrop)
-        Dim objFi As System.IO.FileAttributes = System.IO.File.GetAttributes("C:\")
+        Dim objFi As System.IO.FileAttributes
         Dim strMsg As String = ""
         Dim bolErrPDF As Boolean = False
         Dim bolFolder As Boolean = False
@@ -340,7 +340,7 @@ proc_exit:
 
             objFi = System.IO.File.GetAttributes(strData(0))
             ' A dropped folder is told apart by its Directory attribute bit, not by its name.
-            If (objFi And IO.FileAttributes.Directory) = IO.FileAttributes.Directory Then
+            If (objFi And System.IO.FileAttributes.Directory) = System.IO.FileAttributes.Directory Then
                 strMsg = "フォルダは設定できません."
                 bolFolder = True
 
@@ -390,7 +390,7 @@ proc_exit:
 
     Private Sub lstFileAdd_DragDrop(sender As Object, e As DragEventArgs) Handles lstFileAdd.DragDrop
         Dim strData() As String = e.Data.GetData(DataFormats.FileDrop)
-        Dim objFi As System.IO.FileAttributes = System.IO.File.GetAttributes("C:\")
+        Dim objFi As System.IO.FileAttributes
         Dim intCnt As Integer = 0
         Dim strMsg As String = ""
         Dim intFolder As Integer = 0
@@ -413,7 +413,7 @@ proc_exit:
 
 
             objFi = System.IO.File.GetAttributes(strData(intCnt))
-            If (objFi And IO.FileAttributes.Directory) = IO.FileAttributes.Directory Then
+            If (objFi And System.IO.FileAttributes.Directory) = System.IO.FileAttributes.Directory Then
                 'フォルダの場合
                 intFolder = intFolder + 1
 
