@@ -32,9 +32,8 @@ Module basComm
 
         If strIn Is Nothing Then Return 0
 
-        If Double.TryParse(strIn.Trim, Globalization.NumberStyles.Number, Globalization.CultureInfo.CurrentCulture, dblRet) = False Then
-            dblRet = 0
-        End If
+        '数値でない時、TryParse は 0 を返す
+        Double.TryParse(strIn.Trim, Globalization.NumberStyles.Number, Globalization.CultureInfo.CurrentCulture, dblRet)
 
         Return dblRet
     End Function
