@@ -14,19 +14,20 @@ Friend Module TestHelper
     Friend ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "zenvaNo.Tests")
     Friend ReadOnly ExplorerLog As String = Path.Combine(Work, "explorer.log")
 
-    ''' <summary>A new form with its Load run; stubs/ goes on PATH for the outside programs.</summary>
-    Friend Function NewForm() As frmPDFAdd
+    ''' <summary>Once for the run: stubs/ on PATH for the outside programs, the folders made.</summary>
+    Sub New()
         Dim strDir As String = AppDomain.CurrentDomain.BaseDirectory
         Do Until Directory.Exists(Path.Combine(strDir, "stubs"))
             strDir = Path.GetDirectoryName(strDir.TrimEnd(Path.DirectorySeparatorChar))
         Loop
-        If Not Environment.GetEnvironmentVariable("PATH").StartsWith(Path.Combine(strDir, "stubs")) Then
-            Environment.SetEnvironmentVariable("PATH", Path.Combine(strDir, "stubs") & Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
-        End If
+        Environment.SetEnvironmentVariable("PATH", Path.Combine(strDir, "stubs") & Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
         Environment.SetEnvironmentVariable("EXPLORER_LOG", ExplorerLog)
         Directory.CreateDirectory(Desktop)
         Directory.CreateDirectory(Work)
+    End Sub
 
+    ''' <summary>A new form with its Load run.</summary>
+    Friend Function NewForm() As frmPDFAdd
         Dim frm As New frmPDFAdd
         Raise(frm, "frmPDFAdd_Load", EventArgs.Empty)
         Return frm
