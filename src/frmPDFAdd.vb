@@ -1202,7 +1202,12 @@ proc_exit:
 
             pRetVal = basFile.pChk_File(strFilePDF)
             If pRetVal = eRetCode.failed Then
+                strMsg = "StartPDFCutOutPage.でエラーがありました."
+                strMsg = strMsg & vbCrLf & " ベース.PDFファイルが存在しません."
 
+                MessageBox.Show(Me, strMsg, "確認", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+
+                GoTo proc_exit
             Else
                 objProgressBar.Visible = True
                 objProgressBar.Minimum = 0
@@ -1323,7 +1328,12 @@ proc_exit:
 
             pRetVal = basFile.pChk_File(strFilePDF)
             If pRetVal = eRetCode.failed Then
+                strMsg = "StartPDFDeletePage.でエラーがありました."
+                strMsg = strMsg & vbCrLf & " ベース.PDFファイルが存在しません."
 
+                MessageBox.Show(Me, strMsg, "確認", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+
+                GoTo proc_exit
             Else
                 objProgressBar.Visible = True
                 objProgressBar.Minimum = 0
@@ -1445,9 +1455,9 @@ proc_exit:
         End If
 
 
-        ' A non-zero number in cmbInput replaces the angle passed in, whichever rotate mode called
-        ' this. The file name above was already built from the passed angle.
-        If intUserRotate = 0 Then
+        ' A non-zero number in cmbInput replaces the angle passed in only in 回転 mode. The ±90
+        ' modes keep their own angle, whatever was left in the disabled box.
+        If intUserRotate = 0 Or ChkInput.Checked = False Then
             '設定値
         Else
             '指定値
@@ -1459,7 +1469,12 @@ proc_exit:
 
             pRetVal = basFile.pChk_File(strFilePDF)
             If pRetVal = eRetCode.failed Then
+                strMsg = "StartPDFDeletePage.でエラーがありました."
+                strMsg = strMsg & vbCrLf & " ベース.PDFファイルが存在しません."
 
+                MessageBox.Show(Me, strMsg, "確認", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+
+                GoTo proc_exit
             Else
                 objProgressBar.Visible = True
                 objProgressBar.Minimum = 0
@@ -1594,10 +1609,10 @@ proc_exit:
     Private Sub SetComboBox()
         Dim intCnt As Integer = 0
 
-        ' This fills the angle list with 45, 90 and so on up to 360. The box also accepts a typed
-        ' value.
-        For intCnt = 1 To 8
-            cmbInput.Items.Add(intCnt * 45)
+        ' This fills the angle list with 90, 180, 270 and 360, the angles a page can be turned by.
+        ' The box also accepts a typed value.
+        For intCnt = 1 To 4
+            cmbInput.Items.Add(intCnt * 90)
         Next intCnt
 
     End Sub

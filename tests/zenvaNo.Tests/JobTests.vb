@@ -51,7 +51,11 @@ Public Class JobTests
 
         Assert.Equal(mDONE, Start(FormWithBase(Function(f) f.chk90Left, strBase, 1, 3)))
         Assert.Equal({"100/-90", "200/0", "300/-90"}, ReadPages("--90.turn.pdf"))
-        Assert.Equal(mDONE, Start(FormWithBase(Function(f) f.chk90Right, strBase, 2)))
+        ' An angle left in the box from 回転 mode is not applied after switching to ＋90.
+        Dim frm = FormWithBase(Function(f) f.ChkInput, strBase, 2)
+        frm.cmbInput.Text = "180"
+        frm.chk90Right.Checked = True
+        Assert.Equal(mDONE, Start(frm))
         Assert.Equal({"100/0", "200/90", "300/0"}, ReadPages("+90.turn.pdf"))
         DeleteOutput("--90.turn.pdf", "+90.turn.pdf")
     End Sub
@@ -62,7 +66,7 @@ Public Class JobTests
         Dim strBase = MakePdf("angle.pdf", 100, 200)
 
         Dim frm = FormWithBase(Function(f) f.ChkInput, strBase, 2)
-        frm.cmbInput.SelectedIndex = 3
+        frm.cmbInput.SelectedIndex = 1
         Assert.Equal(mDONE, Start(frm))
         Assert.Equal({"100/0", "200/180"}, ReadPages("+180.angle.pdf"))
 
@@ -74,9 +78,9 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub TurnByAngle_NotAMultipleOf90EndsInTheErrorBoxAndWritesNothing()
+    Public Sub TurnByAngle_TypedNotAMultipleOf90EndsInTheErrorBoxAndWritesNothing()
         Dim frm = FormWithBase(Function(f) f.ChkInput, MakePdf("odd.pdf", 100), 1)
-        frm.cmbInput.SelectedIndex = 0
+        frm.cmbInput.Text = "45"
 
         Dim strBox = Start(frm)
         Assert.StartsWith("StartPDFDeletePage.でエラーがありました.", strBox)

@@ -84,6 +84,21 @@ Public Class RefusalTests
     End Sub
 
     <Fact>
+    Public Sub ABaseGoneAfterItsPagesWereRead_IsReportedNotDone()
+        Dim strBase = MakePdf("moved.pdf", 100, 200)
+        Dim frmDelete = JobTests.FormWithBase(Function(f) f.chkDelete, strBase, 1)
+        Dim frmTurn = JobTests.FormWithBase(Function(f) f.chk90Right, strBase, 1)
+        Dim frmCut = JobTests.FormWithBase(Function(f) f.chkCutOut, strBase)
+        frmCut.txtNumFrom.Text = "1"
+        frmCut.txtNumTo.Text = "1"
+        File.Delete(strBase)
+
+        Assert.Equal("StartPDFDeletePage.でエラーがありました." & vbCrLf & " ベース.PDFファイルが存在しません.", Refused(frmDelete, "-moved.pdf"))
+        Assert.Equal("StartPDFDeletePage.でエラーがありました." & vbCrLf & " ベース.PDFファイルが存在しません.", Refused(frmTurn, "+90.moved.pdf"))
+        Assert.Equal("StartPDFCutOutPage.でエラーがありました." & vbCrLf & " ベース.PDFファイルが存在しません.", Refused(frmCut, "c001-001_moved.pdf"))
+    End Sub
+
+    <Fact>
     Public Sub AnExistingOutput_IsRefusedAndKept()
         Dim frm = JobTests.FormWithBase(Function(f) f.chkDelete, MakePdf("exists.pdf", 100, 200), 1)
         File.WriteAllText(Path.Combine(Desktop, "-exists.pdf"), "mine")

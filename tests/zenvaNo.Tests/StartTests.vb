@@ -5,7 +5,7 @@ Public Class StartTests
     <Fact>
     Public Sub Load_FillsAnglesTitleAndRestoresTheSavedLocation()
         Dim frm = NewForm()
-        Assert.Equal({45, 90, 135, 180, 225, 270, 315, 360}, frm.cmbInput.Items.Cast(Of Integer).ToArray)
+        Assert.Equal({90, 180, 270, 360}, frm.cmbInput.Items.Cast(Of Integer).ToArray)
         Assert.EndsWith(" ver.1.0.0", frm.Text)
         Assert.True(frm.KeyPreview)
 
