@@ -144,7 +144,7 @@ Public Class frmPDFAdd
     End Sub
 
 
-    Private Sub frmPDFAdd_FTPFILELIST_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub frmPDFAdd_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         Dim bolShift As Boolean
 
         If e.KeyCode = Keys.Enter Then

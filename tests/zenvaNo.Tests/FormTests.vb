@@ -152,9 +152,9 @@ Public Class FormTests
         frm.Show()
         frm.txtNumFrom.Focus()
 
-        Raise(frm, "frmPDFAdd_FTPFILELIST_KeyDown", New KeyEventArgs(Keys.Enter))
+        Raise(frm, "frmPDFAdd_KeyDown", New KeyEventArgs(Keys.Enter))
         Assert.Same(frm.txtNumTo, frm.ActiveControl)
-        Raise(frm, "frmPDFAdd_FTPFILELIST_KeyDown", New KeyEventArgs(Keys.Enter Or Keys.Shift))
+        Raise(frm, "frmPDFAdd_KeyDown", New KeyEventArgs(Keys.Enter Or Keys.Shift))
         Assert.Same(frm.txtNumFrom, frm.ActiveControl)
 
         Dim e = New KeyPressEventArgs(ControlChars.Cr)
