@@ -1162,8 +1162,8 @@ proc_exit:
 
         Dim strMsg As String = ""
         Dim strPath As String = basFile.pGetPath2DeskTop
-        Dim strDelName As String = ""
-        Dim strDel_Net As String = ""
+        Dim strCutOutName As String = ""
+        Dim strCutOut_Net As String = ""
 
         'あれば開く
         Dim objPdfDocO As New PdfSharp.Pdf.PdfDocument
@@ -1179,17 +1179,17 @@ proc_exit:
         ' The name is "c", then From and To padded to three digits, then the lowercased base name.
         ' From 2, To 15 and "Plan.PDF" give "c002-015_plan.pdf". Wider numbers are not cut: From
         ' 1200 gives "1200".
-        strDelName = "c" & lngFromPage.ToString("000") & "-" & lngToPage.ToString("000") & "_" & basFile.pGetFilePathName2FileNameNet(strFilePDF).ToLower
-        strDel_Net = basFile.pAdd_PathFileNet(strPath, strDelName)
+        strCutOutName = "c" & lngFromPage.ToString("000") & "-" & lngToPage.ToString("000") & "_" & basFile.pGetFilePathName2FileNameNet(strFilePDF).ToLower
+        strCutOut_Net = basFile.pAdd_PathFileNet(strPath, strCutOutName)
 
-        pRetVal = basFile.pChk_File(strDel_Net)
+        pRetVal = basFile.pChk_File(strCutOut_Net)
         If pRetVal = eRetCode.failed Then
             'OK
 
         Else
             strMsg = "StartPDFCutOutPage.でエラーがありました."
             strMsg = strMsg & vbCrLf & " 出力先ファイルが存在しています."
-            strMsg = strMsg & vbCrLf & "「" & strDelName & "」"
+            strMsg = strMsg & vbCrLf & "「" & strCutOutName & "」"
             strMsg = strMsg & vbCrLf & " 手動で削除してください."
 
             MessageBox.Show(Me, strMsg, "確認", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -1256,7 +1256,7 @@ proc_exit:
 
                 objPdfDocO.Close()
 
-                objPdfDocC.Save(strDel_Net)
+                objPdfDocC.Save(strCutOut_Net)
                 objPdfDocC.Close()
 
             End If
@@ -1397,8 +1397,8 @@ proc_exit:
 
         Dim strMsg As String = ""
         Dim strPath As String = basFile.pGetPath2DeskTop
-        Dim strDelName As String = ""
-        Dim strDel_Net As String = ""
+        Dim strTurnName As String = ""
+        Dim strTurn_Net As String = ""
 
         'あれば開く
         Dim objPdfDocO As New PdfSharp.Pdf.PdfDocument
@@ -1410,21 +1410,21 @@ proc_exit:
         If intRotate < 0 Then
             ' For -90, ToString("00") keeps its own sign, giving "--90.name.pdf". For 90 the name
             ' is "+90.name.pdf", and for 45 it is "+45.name.pdf".
-            strDelName = "-" & intRotate.ToString("00") & "." & basFile.pGetFilePathName2FileNameNet(strFilePDF).ToLower
+            strTurnName = "-" & intRotate.ToString("00") & "." & basFile.pGetFilePathName2FileNameNet(strFilePDF).ToLower
         Else
-            strDelName = "+" & intRotate.ToString("00") & "." & basFile.pGetFilePathName2FileNameNet(strFilePDF).ToLower
+            strTurnName = "+" & intRotate.ToString("00") & "." & basFile.pGetFilePathName2FileNameNet(strFilePDF).ToLower
 
         End If
-        strDel_Net = basFile.pAdd_PathFileNet(strPath, strDelName)
+        strTurn_Net = basFile.pAdd_PathFileNet(strPath, strTurnName)
 
-        pRetVal = basFile.pChk_File(strDel_Net)
+        pRetVal = basFile.pChk_File(strTurn_Net)
         If pRetVal = eRetCode.failed Then
             'OK
 
         Else
             strMsg = "StartPDFDeletePage.でエラーがありました."
             strMsg = strMsg & vbCrLf & " 出力先ファイルが存在しています."
-            strMsg = strMsg & vbCrLf & "「" & strDelName & "」"
+            strMsg = strMsg & vbCrLf & "「" & strTurnName & "」"
             strMsg = strMsg & vbCrLf & " 手動で削除してください."
 
             MessageBox.Show(Me, strMsg, "確認", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -1505,7 +1505,7 @@ proc_exit:
 
                 objPdfDocO.Close()
 
-                objPdfDocD.Save(strDel_Net)
+                objPdfDocD.Save(strTurn_Net)
                 objPdfDocD.Close()
 
 
