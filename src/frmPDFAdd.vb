@@ -477,9 +477,6 @@ proc_exit:
 
 
     Private Sub objMenuDelOne_Click(sender As Object, e As EventArgs) Handles objMenuDelOne.Click
-        Dim intCnt As Integer
-        Dim strList() As String
-
         If lstFileAdd.Items.Count = 0 Then
             GoTo proc_exit
         End If
@@ -834,12 +831,9 @@ proc_exit:
 
         Dim strBaseName As String = basFile.pGetFilePathName2FileNameNet(txtFileBase.Text.Trim)
         Dim strBaseName_WK As String = basFile.pGetFilePathName2FileNameNet(txtFileBase.Text.Trim).ToLower     '小文字変換
-        Dim strAddName_WK As String = ""
 
         Dim lngFromPage As Long = pIn2Number(txtNumFrom.Text)
         Dim lngToPage As Long = pIn2Number(txtNumTo.Text)
-
-        Dim lngMax As Long = pIn2Number(lblPageMax.Text)
 
         Try
             ' With no mode chosen, Add is checked here, which runs chkAdd_CheckedChanged and
@@ -879,8 +873,6 @@ proc_exit:
                                     Continue For
 
                                 Else
-
-                                    strAddName_WK = strEdit(0).Trim.ToLower '小文字変換
 
                                     ' Only file names are compared, lowercased, not paths. An
                                     ' added file with the base file's name is refused even if it
@@ -1027,7 +1019,6 @@ proc_exit:
         Dim strAdd_Net As String = ""
 
         Dim strBaseFile As String = txtFileBase.Text.Trim
-        Dim strAddFile As String = ""
         Dim strFile_Net As String = ""
 
         Dim intCnt As Integer = 0
@@ -1039,8 +1030,6 @@ proc_exit:
         Dim objPdfPage As PdfSharp.Pdf.PdfPage
 
         Dim intPage As Integer = 0
-
-        Dim MAX_CNT As Integer = 0
 
 
         ' The output is "+" and the lowercased base file name, on the desktop. "Report.PDF"
