@@ -197,8 +197,8 @@ Public Class frmPDFAdd
             pRetVal = StartPDFTrunPage(txtFileBase.Text.Trim, 90)
 
         ElseIf ChkInput.Checked Then
-            ' The combo text becomes a whole angle here, but StartPDFTrunPage also reads cmbInput
-            ' itself.
+            ' The combo text becomes a whole angle here. StartPDFTrunPage turns the pages by the
+            ' angle passed in, which is also the one in the file name.
             pRetVal = StartPDFTrunPage(txtFileBase.Text.Trim, CInt(pIn2Number(cmbInput.Text)))
 
         ElseIf chkCutOut.Checked = True Then
@@ -1394,7 +1394,6 @@ proc_exit:
         Dim objPdfDocD As New PdfSharp.Pdf.PdfDocument
 
         Dim intNowPage As Integer = 0
-        Dim intUserRotate As Integer = pIn2Number(cmbInput.Text.Trim)
 
         If intRotate < 0 Then
             ' For -90, ToString("00") keeps its own sign, giving "--90.name.pdf". For 90 the name
@@ -1441,16 +1440,6 @@ proc_exit:
 
             GoTo proc_exit
 
-        End If
-
-
-        ' A non-zero number in cmbInput replaces the angle passed in only in 回転 mode. The ±90
-        ' modes keep their own angle, whatever was left in the disabled box.
-        If intUserRotate = 0 Or ChkInput.Checked = False Then
-            '設定値
-        Else
-            '指定値
-            intRotate = intUserRotate
         End If
 
 
